@@ -10,6 +10,8 @@ Public Class AWP
         Try
 
             Dim _HotKeys As New HotKeys
+            Dim _Loader As New PropertyLoader
+            _Loader.LoadPropertiesInto(_Loader.LoadPropertyBlocks(FileToLoad), _HotKeys)
 
             Return _HotKeys
 

@@ -387,7 +387,7 @@ Partial Class frmMain
         Me.panelAutomation.Dock = System.Windows.Forms.DockStyle.Left
         Me.panelAutomation.Location = New System.Drawing.Point(314, 4)
         Me.panelAutomation.Name = "panelAutomation"
-        Me.panelAutomation.Size = New System.Drawing.Size(240, 28)
+        Me.panelAutomation.Size = New System.Drawing.Size(260, 28)
         Me.panelAutomation.TabIndex = 9
         '
         'MenuStrip1
