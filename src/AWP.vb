@@ -1026,11 +1026,11 @@ Public Class AWP
                             With Setting
 
                                 ' Setting lines have the form Prefix.Name = Value // comment.
-                                ' NamePrefix is everything before the first ".", so
-                                ' "Mayhem.TickRate = 7000 // fast" gives NamePrefix "Mayhem". On a
-                                ' line with no ".", the whole line becomes the prefix, and the
+                                ' NamePrefix is everything before the first "." of the text before
+                                ' "=", so "Mayhem.TickRate = 7000 // fast" gives NamePrefix "Mayhem".
+                                ' On a key with no ".", the whole key becomes the prefix, and the
                                 ' Replace below then finds nothing to strip.
-                                .NamePrefix = Split(CurrentLine, ".", , CompareMethod.Binary)(0).Trim.Replace(vbTab, "")
+                                .NamePrefix = Split(Split(CurrentLine, "=", , CompareMethod.Binary)(0), ".", , CompareMethod.Binary)(0).Trim.Replace(vbTab, "")
                                 ' Replace removes every occurrence of "Prefix." in the line, not
                                 ' only the leading one, so the same text inside the value or
                                 ' comment is removed as well.
@@ -1062,15 +1062,17 @@ Public Class AWP
                         If CurrentLine.StartsWith("/*") Then
 
                             LastComment = ""
-                            CurrentLine = ""
+                            ' A comment closed on its opening line reads no further lines.
+                            CurrentLine = If(CurrentLine.Substring(2).Contains("*/"), "*/", "")
 
-                            Do Until CurrentLine.StartsWith("*/")
+                            ' A comment left open ends with the file.
+                            Do Until CurrentLine.Trim.StartsWith("*/") OrElse SR.EndOfStream
 
                                 'INFO: Get the next line
                                 CurrentLine = SR.ReadLine
 
                                 'INFO: If the current line is not the beginning or end of a multi-line comment, then add it
-                                If (CurrentLine.StartsWith("/*") = False) AndAlso (CurrentLine.StartsWith("*/") = False) Then
+                                If (CurrentLine.Trim.StartsWith("/*") = False) AndAlso (CurrentLine.Trim.StartsWith("*/") = False) Then
 
                                     'INFO: Made this its own property, just to easily differentiate "group comments" from "this setting's in line comment"
                                     CurrentLine = CurrentLine.Replace("//", "")

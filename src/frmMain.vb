@@ -439,11 +439,11 @@ Public Class frmMain
 
             If System.Environment.CommandLine.Trim <> "" Then
                 ' CommandLine includes the program path. Split is case-sensitive, and the text
-                ' after the first "-file" is taken trimmed: app.exe -file my.cfg gives "my.cfg".
-                ' Text after a second "-file" is dropped.
+                ' after the first "-file" is taken trimmed of spaces and quotes:
+                ' app.exe -file "my.cfg" gives "my.cfg". Text after a second "-file" is dropped.
                 Dim foo() As String = Split(System.Environment.CommandLine, "-file")
                 If foo.Length > 1 Then
-                    filepathDEV = foo(1).Trim
+                    filepathDEV = foo(1).Trim.Trim(""""c)
                 End If
             End If
             ' Loading runs before the preset list is filled and before Ready is set.

@@ -7,12 +7,16 @@ Public Class AWPTests
         Dim blocks As List(Of AWP.PropertyBlock) = Loader.LoadPropertyBlocks(WriteCfg(
             "Mayhem.Orphan = 1" & vbLf & "// a comment line" & vbLf & vbLf &
             "  [Mayhem]" & vbLf & vbTab & "Mayhem.TickRate = 7000 // fast" & vbLf &
-            "/*" & vbLf & "  first // note" & vbLf & "*/" & vbLf & "Mayhem.Enabled=True" & vbLf & "[HUB]" & vbLf))
+            "/*" & vbLf & "  first // note" & vbLf & "*/" & vbLf & "Mayhem.Enabled=True" & vbLf & "/* one line */" & vbLf &
+            "/*" & vbLf & "  second" & vbLf & "  */" & vbLf & "Rate = 1.5" & vbLf & "[HUB]" & vbLf & "/*" & vbLf & "unclosed" & vbLf))
         Assert.Equal({"[Mayhem]", "[HUB]"}, blocks.Select(Function(b) b.Name))
         Dim tick As AWP.PropertyBlockSetting = blocks(0).Settings(0)
         Assert.Equal({"Mayhem", "TickRate", "7000", "fast"}, {tick.NamePrefix, tick.Name, tick.Value, tick.Comment})
         Assert.Equal({"  first  note"}, tick.CommentsUnder)
-        Assert.Equal({"TickRate", "Enabled"}, blocks(0).Settings.Select(Function(s) s.Name))
+        Assert.Equal({"TickRate", "Enabled", "Rate"}, blocks(0).Settings.Select(Function(s) s.Name))
+        Assert.Equal({"  second"}, blocks(0).Settings(1).CommentsUnder)
+        Dim rate As AWP.PropertyBlockSetting = blocks(0).Settings(2)
+        Assert.Equal({"Rate", "Rate", "1.5", "unclosed"}, {rate.NamePrefix, rate.Name, rate.Value, rate.CommentsUnder.Single()})
         Assert.Empty(blocks(1).Settings)
     End Sub
 
