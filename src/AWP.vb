@@ -358,8 +358,8 @@ Public Class AWP
 
 #End Region
 
-                    ' Success is set only on this path. Every other type returns False even when
-                    ' its fields were loaded.
+                    ' Success is set at the end of each type's path, so a type with no path returns
+                    ' False.
                     Success = True
 
                 ElseIf TypeOf ObjectToPopulate Is PlayerAssist Then
@@ -424,6 +424,8 @@ Public Class AWP
                     End If
 
 #End Region
+
+                    Success = True
 
                 ElseIf TypeOf ObjectToPopulate Is CarCrews Then
 
@@ -492,6 +494,8 @@ Public Class AWP
 
 #End Region
 
+                    Success = True
+
                 ElseIf TypeOf ObjectToPopulate Is StreetThugs Then
 
                     'INFO: Loading StreetThugs
@@ -557,6 +561,8 @@ Public Class AWP
 
 #End Region
 
+                    Success = True
+
                 ElseIf TypeOf ObjectToPopulate Is Mayhem Then
 
                     'INFO: Loading Mayhem
@@ -621,6 +627,8 @@ Public Class AWP
 
 #End Region
 
+                    Success = True
+
                 ElseIf TypeOf ObjectToPopulate Is CarSpawner Then
 
                     'INFO: Loading CarSpawner
@@ -684,6 +692,8 @@ Public Class AWP
 
 #End Region
 
+                    Success = True
+
                 ElseIf TypeOf ObjectToPopulate Is Performance Then
 
                     'INFO: Loading Performance
@@ -745,6 +755,8 @@ Public Class AWP
                     End If
 
 #End Region
+
+                    Success = True
 
                 ElseIf TypeOf ObjectToPopulate Is Police Then
 
@@ -808,6 +820,8 @@ Public Class AWP
 
 #End Region
 
+                    Success = True
+
                 ElseIf TypeOf ObjectToPopulate Is Debug Then
 
                     'INFO: Loading Debug
@@ -870,6 +884,8 @@ Public Class AWP
 
 #End Region
 
+                    Success = True
+
                 ElseIf TypeOf ObjectToPopulate Is HUB Then
 
                     'INFO: Loading HUB
@@ -931,6 +947,8 @@ Public Class AWP
                     End If
 
 #End Region
+
+                    Success = True
 
                 End If
 

@@ -49,9 +49,9 @@ Public Class frmMain
         ''' parsed as a vector. A route is added only when its #END is reached.
         ''' </summary>
         Public Function LoadTaskRoutes(ByVal FileToLoad As String) As List(Of TaskRoute)
+            Dim fs As New IO.FileStream(FileToLoad, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+            Dim sr As New IO.StreamReader(fs)
             Try
-                Dim fs As New IO.FileStream(FileToLoad, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
-                Dim sr As New IO.StreamReader(fs)
                 Dim StartCapture As Boolean = False
                 Dim isFirstLine As Boolean = False
                 Dim tmp As String = ""
@@ -65,7 +65,7 @@ Public Class frmMain
                     If tmp.StartsWith("#BEGIN") Then
                         captureRoute = True
                         tmp = ""
-                        While captureRoute
+                        While captureRoute AndAlso Not sr.EndOfStream
                             tmp = sr.ReadLine.Trim
                             If (tmp.StartsWith("[")) Then
                                 newRoute.Name = tmp.Replace("[", "").Replace("]", "").Trim
@@ -87,6 +87,9 @@ Public Class frmMain
             Catch ex As Exception
                 ' Throw without an argument rethrows with the original stack trace.
                 Throw
+            Finally
+                ' Closing the reader also closes the file.
+                sr.Close()
             End Try
 
         End Function
@@ -144,7 +147,7 @@ Public Class frmMain
             'Clear the log if it's huge
             If Me.txtLog.Text.Length > 5000 Then
                 Dim aba As New List(Of String)
-                For i As Integer = txtLog.Lines.Count - 1 - 10 To txtLog.Lines.Count - 1
+                For i As Integer = Math.Max(0, txtLog.Lines.Count - 10) To txtLog.Lines.Count - 1
                     aba.Add("* " & txtLog.Lines(i))
                 Next
                 txtLog.Clear()
@@ -581,6 +584,7 @@ Public Class frmMain
             ' The dialog is modal; the code below runs only after it closes.
             Dim f As New frmHotkeysPoller
             f.ShowDialog()
+            f.Dispose()
             If LastNode IsNot Nothing Then
                 Try
                     tvBlocks.Focus()
