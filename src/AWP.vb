@@ -49,9 +49,9 @@ Public Class AWP
 
                         Dim _Blocks As New List(Of PropertyBlock)
 
-                        For Each _Setting As PropertyBlock In Blocks
+                        For Each _Block As PropertyBlock In Blocks
 
-                            _Blocks.Add(_Setting)
+                            _Blocks.Add(_Block)
 
                         Next
 
@@ -62,12 +62,12 @@ Public Class AWP
 
                             For index2 As Integer = 0 To index - 1
 
-                                Dim Setting As PropertyBlock = _Blocks(index2)
+                                Dim Block As PropertyBlock = _Blocks(index2)
 
                                 ' Brackets and surrounding spaces are ignored, so "[Mayhem]" sorts
                                 ' as "Mayhem". The > comparison follows the Option Compare setting
                                 ' in effect, and a block whose Name is Nothing throws here.
-                                CurrentName = Setting.Name.Replace("[", "").Replace("]", "").Trim()
+                                CurrentName = Block.Name.Replace("[", "").Replace("]", "").Trim()
                                 NextName = _Blocks(index2 + 1).Name.Replace("[", "").Replace("]", "").Trim()
 
                                 ' Swapping only on strictly greater keeps blocks with equal names
@@ -182,15 +182,10 @@ Public Class AWP
         ''' </summary>
         Public Function LoadPropertiesInto(ByVal LoadedBlocks As List(Of PropertyBlock), ByRef ObjectToPopulate As Object) As Boolean
 
-            Static MethodName As String = "LoadProperties() "
-
             Dim Success As Boolean = False
 
             Dim _Fields As System.Data.PropertyCollection = New System.Data.PropertyCollection
 
-#Region "FOREACH INHERIT"
-
-            Dim _AssemblyToScan As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
             Try
 
                 ' Null arguments or an empty block list throw before any field is changed.
@@ -211,7 +206,7 @@ Public Class AWP
                 ' place of the one they held.
                 Dim _AllThugs As New AllThugs
 
-#Region "LOAD AT-MOST-INHERITED _AllThugs FIELD DATA FIRST RIGHT HERE"
+#Region "LOAD AllThugs FIELDS"
 
                 _Fields = New System.Data.PropertyCollection
                 For Each Block As PropertyBlock In LoadedBlocks
@@ -956,15 +951,7 @@ Public Class AWP
 
                 Throw ex
 
-            Finally
-
-                If Not _AssemblyToScan Is Nothing Then
-                    _AssemblyToScan = Nothing
-                End If
-
             End Try
-
-#End Region
 
             Return Success
 
@@ -993,13 +980,8 @@ Public Class AWP
                 'INFO: Create StreamReader for this FileStream
                 SR = New System.IO.StreamReader(FS)
 
-                Dim Found As Boolean = False
-                Dim TurningOff As Boolean = False
                 Dim Block As New PropertyBlock
                 Dim Setting As New PropertyBlockSetting
-                Dim InBlock As Boolean = False
-                Dim LastComment As String = ""
-                Dim RecentCommentsUnder As New List(Of String)
                 Dim CurrentLine As String = ""
 
                 While (SR.EndOfStream = False)
@@ -1024,15 +1006,10 @@ Public Class AWP
                         Block = New PropertyBlock
                         Block.Name = CurrentLine
 
-                        'INFO: Signal that we are in a block from here on out
-                        InBlock = True
-
                         'INFO: Local the block in memory
                         _Blocks.Add(Block)
 
                     Else '########################################################################################################################
-
-                        Dim Temp As String = ""
 
                         'INFO: This handles multi-line fields --- going to have to process this stuff at the LoadProperty method level
                         If CurrentLine.StartsWith("/*") OrElse CurrentLine.StartsWith("*/") Then
@@ -1079,7 +1056,6 @@ Public Class AWP
                         'INFO: Check for a multi-line comment
                         If CurrentLine.StartsWith("/*") Then
 
-                            LastComment = ""
                             ' A comment closed on its opening line reads no further lines.
                             CurrentLine = If(CurrentLine.Substring(2).Contains("*/"), "*/", "")
 
@@ -1100,12 +1076,9 @@ Public Class AWP
 
                             Loop
 
-                            LastComment = ""
-
                         End If
 
                         CurrentLine = ""
-                        LastComment = ""
 
                     End If
 
@@ -1184,8 +1157,7 @@ Public Class AWP
 
             Try
 
-                Dim Ret As String = ""
-                Ret = KeyCode.ToString
+                Dim Ret As String = KeyCode.ToString
 
                 If ALT = True Then
                     Ret = Ret & "|A"
@@ -1218,29 +1190,28 @@ Public Class AWP
 
             Try
 
-                Dim _Hotkey As String = Split(SettingValue, "|", , CompareMethod.Binary)(0)
-                Dim Arguments As String = SettingValue
+                Dim KeyCodeText As String = Split(SettingValue, "|", , CompareMethod.Binary)(0)
 
                 Dim HK As New HotKeyPackage
 
-                HK.KeyCode = Integer.Parse(_Hotkey)
+                HK.KeyCode = Integer.Parse(KeyCodeText)
 
                 ' Modifiers are found by searching the whole value for the capital letters A, C
                 ' and S, so order and separators don't matter. "65|S|A" and "65|A|S" both give key
                 ' 65 with ALT and SHIFT. Lower-case letters are not recognised.
-                If Arguments.Contains("A") Then
+                If SettingValue.Contains("A") Then
                     HK.ALT = True
                 Else
                     HK.ALT = False
                 End If
 
-                If Arguments.Contains("C") Then
+                If SettingValue.Contains("C") Then
                     HK.CONTROL = True
                 Else
                     HK.CONTROL = False
                 End If
 
-                If Arguments.Contains("S") Then
+                If SettingValue.Contains("S") Then
                     HK.SHIFT = True
                 Else
                     HK.SHIFT = False
