@@ -25,11 +25,10 @@ Public Class frmMain
             ''' </summary>
             Public Sub New(ByVal VectorString As String)
                 Me.VS = VectorString
-                Dim foo As String()
-                foo = Split(VectorString, ",")
-                Me.X = Single.Parse(foo(0))
-                Me.Y = Single.Parse(foo(1))
-                Me.Z = Single.Parse(foo(2))
+                Dim parts As String() = Split(VectorString, ",")
+                Me.X = Single.Parse(parts(0))
+                Me.Y = Single.Parse(parts(1))
+                Me.Z = Single.Parse(parts(2))
             End Sub
             ''' <summary>
             ''' Returns the stored input string rather than reformatting X, Y and Z.
@@ -52,31 +51,27 @@ Public Class frmMain
             Dim fs As New IO.FileStream(FileToLoad, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
             Dim sr As New IO.StreamReader(fs)
             Try
-                Dim StartCapture As Boolean = False
-                Dim isFirstLine As Boolean = False
-                Dim tmp As String = ""
-                Dim lines As New List(Of String)
-                Dim sb As New System.Text.StringBuilder
+                Dim line As String = ""
                 Dim routes As New List(Of TaskRoute)
                 Dim newRoute As New TaskRoute
                 Dim captureRoute As Boolean = False
                 While Not sr.EndOfStream
-                    tmp = sr.ReadLine.Trim.ToUpper
-                    If tmp.StartsWith("#BEGIN") Then
+                    line = sr.ReadLine.Trim.ToUpper
+                    If line.StartsWith("#BEGIN") Then
                         captureRoute = True
-                        tmp = ""
+                        line = ""
                         While captureRoute AndAlso Not sr.EndOfStream
-                            tmp = sr.ReadLine.Trim
-                            If (tmp.StartsWith("[")) Then
-                                newRoute.Name = tmp.Replace("[", "").Replace("]", "").Trim
+                            line = sr.ReadLine.Trim
+                            If (line.StartsWith("[")) Then
+                                newRoute.Name = line.Replace("[", "").Replace("]", "").Trim
                             Else
-                                If tmp.StartsWith("#END") Then
+                                If line.StartsWith("#END") Then
                                     captureRoute = False
                                     routes.Add(newRoute)
                                     newRoute = New TaskRoute
                                     Exit While
                                 Else
-                                    newRoute.Add(tmp)
+                                    newRoute.Add(line)
                                 End If
                             End If
                         End While
@@ -113,7 +108,7 @@ Public Class frmMain
     ''' Filled from the "-file" command-line argument. When not empty, AutoLoad copies it into
     ''' Filenames.ConfigFile.
     ''' </summary>
-    Friend filepathDEV As String
+    Friend filepathArgument As String
     Friend fileUsedWhenLoaded As String = ""
     Friend fileUsedWhenSaved As String = ""
     Friend CR As String = System.Environment.NewLine
@@ -146,16 +141,16 @@ Public Class frmMain
             working = True
             'Clear the log if it's huge
             If Me.txtLog.Text.Length > 5000 Then
-                Dim aba As New List(Of String)
+                Dim lastLines As New List(Of String)
                 For i As Integer = Math.Max(0, txtLog.Lines.Count - 10) To txtLog.Lines.Count - 1
-                    aba.Add("* " & txtLog.Lines(i))
+                    lastLines.Add("* " & txtLog.Lines(i))
                 Next
                 txtLog.Clear()
                 Log("[ Log cleared for performance. Dumping last 10 entries ]")
                 ' Replayed lines carry a "* " prefix. These Log calls return at once from
                 ' LogClearIfBig because working is still True.
-                For Each l As String In aba
-                    Log(l)
+                For Each line As String In lastLines
+                    Log(line)
                 Next
             End If
         Catch ex As Exception
@@ -202,9 +197,8 @@ Public Class frmMain
             Dim hkStrings As New List(Of String)
             Dim hk As New AWP.HotKeys
             Dim pl As New AWP.PropertyLoader
-            Dim blocks As New List(Of AWP.PropertyBlock)
             ' Reads the file from disk rather than LoadedBlocks, so unsaved edits are not shown.
-            blocks = pl.LoadPropertyBlocks(Filenames.ConfigFile)
+            Dim blocks As List(Of AWP.PropertyBlock) = pl.LoadPropertyBlocks(Filenames.ConfigFile)
             pl.LoadPropertiesInto(blocks, hk)
             ' The first entry is an instruction line, not a hotkey.
             hkStrings.Add("Use AW.Config.2010.exe to change these.")
@@ -241,9 +235,8 @@ Public Class frmMain
             Dim st As New AWP.StreetThugs
             Dim may As New AWP.Mayhem
             Dim per As New AWP.Performance
-            Dim blocks As New List(Of AWP.PropertyBlock)
             Dim pl As New AWP.PropertyLoader
-            blocks = pl.LoadPropertyBlocks(fileUsedWhenLoaded)
+            Dim blocks As List(Of AWP.PropertyBlock) = pl.LoadPropertyBlocks(fileUsedWhenLoaded)
 
             hk.AccelerateVehicle.KeyCode = 123
             pl.LoadPropertiesInto(blocks, hk)
@@ -269,13 +262,13 @@ Public Class frmMain
             tvBlocks.Nodes.Clear()
             txtSetting.Text = ""
             ' A command-line file replaces the default name before the existence checks.
-            If filepathDEV <> "" Then
-                Filenames.ConfigFile = filepathDEV
+            If filepathArgument <> "" Then
+                Filenames.ConfigFile = filepathArgument
             End If
             If My.Computer.FileSystem.FileExists(Filenames.ConfigFile) Then
                 fileUsedWhenLoaded = Filenames.ConfigFile
-            ElseIf My.Computer.FileSystem.FileExists(filepathDEV) Then
-                fileUsedWhenLoaded = filepathDEV
+            ElseIf My.Computer.FileSystem.FileExists(filepathArgument) Then
+                fileUsedWhenLoaded = filepathArgument
             Else
                 MessageBox.Show("App will simply close because didn't find the file: " & Filenames.ConfigFile, "Where is AW2010Config.Temp.Cfg ?", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Close()
@@ -444,9 +437,9 @@ Public Class frmMain
                 ' CommandLine includes the program path. Split is case-sensitive, and the text
                 ' after the first "-file" is taken trimmed of spaces and quotes:
                 ' app.exe -file "my.cfg" gives "my.cfg". Text after a second "-file" is dropped.
-                Dim foo() As String = Split(System.Environment.CommandLine, "-file")
-                If foo.Length > 1 Then
-                    filepathDEV = foo(1).Trim.Trim(""""c)
+                Dim parts() As String = Split(System.Environment.CommandLine, "-file")
+                If parts.Length > 1 Then
+                    filepathArgument = parts(1).Trim.Trim(""""c)
                 End If
             End If
             ' Loading runs before the preset list is filled and before Ready is set.
@@ -493,16 +486,16 @@ Public Class frmMain
             ' dropped.
             Dim fs As New IO.FileStream(fileUsedWhenSaved, IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.ReadWrite)
             Dim sw As New IO.StreamWriter(fs)
-            Dim tmp As String = ""
+            Dim timeStamp As String = ""
             Dim current As String = ""
             Dim ms As Integer = Now.Millisecond
             Dim comment As String = ""
             ' "hh" is a 12-hour clock with no AM/PM marker: 14:05:09.007 is written as
             ' "02:05:09:007", after the short date.
-            tmp = Format(System.DateTime.Now, "hh:mm:ss:") & Format(ms, "000")
+            timeStamp = Format(System.DateTime.Now, "hh:mm:ss:") & Format(ms, "000")
             current = Format(Now(), "short date")
-            tmp = current & " " & tmp
-            Dim lastFileSaveLine As String = "// Last generated by AW.Config.2010.Exe: " & tmp & CR
+            timeStamp = current & " " & timeStamp
+            Dim lastFileSaveLine As String = "// Last generated by AW.Config.2010.Exe: " & timeStamp & CR
             Dim sb As New System.Text.StringBuilder
             With sb
                 .Append("// ***********************************************************************************************************" & CR)
@@ -575,10 +568,10 @@ Public Class frmMain
     End Sub
 
     Private Sub cmdHotKeyPoller_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHotKeyPoller.Click
-        LoadHKP()
+        LoadHotkeysPoller()
 
     End Sub
-    Public Sub LoadHKP()
+    Public Sub LoadHotkeysPoller()
         Try
 
             ' The dialog is modal; the code below runs only after it closes.
@@ -615,7 +608,7 @@ Public Class frmMain
                             ' text "True".
                             If childItem.Name.ToUpper = "ENABLED" Then
                                 childItem.Value = "True"
-                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value.ToString)
+                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value)
                                 Exit For
                             End If
                         End If
@@ -642,7 +635,7 @@ Public Class frmMain
                             ' setting of each block.
                             If childItem.Name.ToUpper = "CREATEBLIPS" Then
                                 childItem.Value = "True"
-                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value.ToString)
+                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value)
                                 Exit For
                             End If
                         End If
@@ -674,7 +667,7 @@ Public Class frmMain
                             Dim childItem As AWP.PropertyBlockSetting = CType(childNode.Tag, AWP.PropertyBlockSetting)
                             If childItem.Name.ToUpper = "ENABLED" Then
                                 childItem.Value = "False"
-                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value.ToString)
+                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value)
                                 Exit For
                             End If
                         End If
@@ -709,7 +702,7 @@ Public Class frmMain
                             Dim childItem As AWP.PropertyBlockSetting = CType(childNode.Tag, AWP.PropertyBlockSetting)
                             If childItem.Name.ToUpper = "ENABLED" Then
                                 childItem.Value = "False"
-                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value.ToString)
+                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value)
                                 Exit For
                             End If
                         End If
@@ -742,7 +735,7 @@ Public Class frmMain
                             Dim childItem As AWP.PropertyBlockSetting = CType(childNode.Tag, AWP.PropertyBlockSetting)
                             If childItem.Name.ToUpper = "ENABLED" Then
                                 childItem.Value = "False"
-                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value.ToString)
+                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value)
                                 Exit For
                             End If
                         End If
@@ -775,7 +768,7 @@ Public Class frmMain
                             Dim childItem As AWP.PropertyBlockSetting = CType(childNode.Tag, AWP.PropertyBlockSetting)
                             If childItem.Name.ToUpper = "ENABLED" Then
                                 childItem.Value = "False"
-                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value.ToString)
+                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value)
                                 Exit For
                             End If
                         End If
@@ -817,7 +810,7 @@ Public Class frmMain
                             Dim childItem As AWP.PropertyBlockSetting = CType(childNode.Tag, AWP.PropertyBlockSetting)
                             If childItem.Name.ToUpper = "CREATEBLIPS" Then
                                 childItem.Value = "False"
-                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value.ToString)
+                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value)
                                 Exit For
                             End If
                         End If
@@ -844,7 +837,7 @@ Public Class frmMain
                             Dim childItem As AWP.PropertyBlockSetting = CType(childNode.Tag, AWP.PropertyBlockSetting)
                             If childItem.Name.ToUpper = "CREATEBLIPS" Then
                                 childItem.Value = "False"
-                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value.ToString)
+                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value)
                                 Exit For
                             End If
                         End If
@@ -871,7 +864,7 @@ Public Class frmMain
                             Dim childItem As AWP.PropertyBlockSetting = CType(childNode.Tag, AWP.PropertyBlockSetting)
                             If childItem.Name.ToUpper = "CREATEBLIPS" Then
                                 childItem.Value = "False"
-                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value.ToString)
+                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value)
                                 Exit For
                             End If
                         End If
@@ -898,7 +891,7 @@ Public Class frmMain
                             Dim childItem As AWP.PropertyBlockSetting = CType(childNode.Tag, AWP.PropertyBlockSetting)
                             If childItem.Name.ToUpper = "CREATEBLIPS" Then
                                 childItem.Value = "False"
-                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value.ToString)
+                                Log(rootItem.Name & " : " & childItem.Name & " = " & childItem.Value)
                                 Exit For
                             End If
                         End If
@@ -1231,13 +1224,13 @@ Public Class frmMain
         End Try
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDev.Click
+    Private Sub btnDev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDev.Click
         Try
             Dim sb As New System.Text.StringBuilder
             ' Each click produces seven new GUIDs, formatted as upper-case VB Const lines and
             ' copied to the clipboard.
             Dim gPlayer As Guid = Guid.NewGuid()
-            Dim q As String = Chr(34)
+            Dim q As String = ControlChars.Quote
             sb.Append("Const GUID_Player As String = " & q & gPlayer.ToString.ToUpper & q & CR)
 
             Dim gCarCrews As Guid = Guid.NewGuid()
