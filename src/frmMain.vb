@@ -195,11 +195,8 @@ Public Class frmMain
     Public Function GetHotKeyReference() As List(Of String)
         Try
             Dim hkStrings As New List(Of String)
-            Dim hk As New AWP.HotKeys
-            Dim pl As New AWP.PropertyLoader
             ' Reads the file from disk rather than LoadedBlocks, so unsaved edits are not shown.
-            Dim blocks As List(Of AWP.PropertyBlock) = pl.LoadPropertyBlocks(Filenames.ConfigFile)
-            pl.LoadPropertiesInto(blocks, hk)
+            Dim hk As AWP.HotKeys = New AWP().GetHotKeys(Filenames.ConfigFile)
             ' The first entry is an instruction line, not a hotkey.
             hkStrings.Add("Use AW.Config.2010.exe to change these.")
             With hk
